@@ -20,7 +20,7 @@ Public Class FrmBonus_point
 
     Private MyDB As New dbManagement("c:\bonus_point\MyDB\Customers.db;")
     'Libs to deal with Computer hardware and OS
-    Private hw As New clsComputerInfo
+    Friend hw As New clsComputerInfo
 
     Public ThisClient As New ConnectedClient.ClientData
 
@@ -422,7 +422,8 @@ Public Class FrmBonus_point
                 If EncodingType = "Greek Windows 1253" Then PRINTER_WIN_Encoding = Encoding.GetEncoding("utf-8")
                 If EncodingType = "Greek Dos 737" Then PRINTER_DOS_Encoding = Encoding.GetEncoding(737)
 
-                Dim KariouByte() As Byte = PRINTER_DOS_Encoding.GetBytes(textbuffer)
+                Dim PRINTER_Encoding As Encoding = If(EncodingType = "Greek Windows 1253", PRINTER_WIN_Encoding, PRINTER_DOS_Encoding)
+                Dim KariouByte() As Byte = PRINTER_Encoding.GetBytes(textbuffer)
                 For Each DatiByte In KariouByte
                     sTemp += Chr(DatiByte)
                 Next
@@ -690,7 +691,7 @@ Public Class FrmBonus_point
         Dim lngBytesReturned As Long
         Dim Read_Response As String
 
-        If FrmCompatibility.USB_CheckBox.Checked Then
+        If GetSetting("Bonus_point", "StartUp", "USB_CheckBox", False) Then
 
             Pack_send = Chr(&HA) & "U" & Chr(&HAA) & Chr(&H1) & Chr(&HA1)
 
@@ -1141,6 +1142,8 @@ wait_number:
                     structUpdate.RecTime = structCustomers(0).RecTime
                     structUpdate.ChangeTime = TimeToUnix(Now)
                     structUpdate.RFID = structCustomers(0).RFID
+                    structUpdate.CarNumber = structCustomers(0).CarNumber
+                    structUpdate.Outputs = structCustomers(0).Outputs
                     structUpdate.Name = structCustomers(0).Name
                     structUpdate.Surname = structCustomers(0).Surname
                     structUpdate.Phone = structCustomers(0).Phone
@@ -1372,8 +1375,8 @@ wait_number:
 
     Public Sub Read_Users()
         For i As Integer = 0 To RFID_user.Length - 1
-            RFID_user(i) = GetSetting("Bonus_point", "StartUp", "User" & i, "")
-            Name_user(i) = GetSetting("Bonus_point", "StartUp", "UserName" & i, "")
+            RFID_user(i) = GetSetting("Bonus_point", "StartUp", "User" & (i + 1), "")
+            Name_user(i) = GetSetting("Bonus_point", "StartUp", "UserName" & (i + 1), "")
         Next i
     End Sub
 
@@ -1416,6 +1419,8 @@ wait_number:
 
         Dim ChkElbisNewProtocol As Boolean = GetSetting("Bonus_point", "StartUp", "ChkElbisNewProtocol", False)
 
+        ' The watcher's thread may carry a read-only culture (Mono raises the event off the UI thread): use a writable copy
+        System.Threading.Thread.CurrentThread.CurrentCulture = CType(System.Threading.Thread.CurrentThread.CurrentCulture.Clone, CultureInfo)
         System.Threading.Thread.CurrentThread.CurrentCulture.NumberFormat.NumberDecimalSeparator = "."
 
         System.Threading.Thread.Sleep(50) ' Wait ready writting file

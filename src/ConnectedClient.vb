@@ -1,0 +1,54 @@
+Imports System.Net.Sockets
+Imports System.Text
+Imports System.Threading
+
+'One network card reader connected to the TCP/IP server of FrmBonus_point
+Public Class ConnectedClient
+
+    Public Class ClientData
+        Public Waiting As String
+        Public Category As String
+        Public Queue As String
+    End Class
+
+    Public Event dataReceived(ByVal sender As ConnectedClient, ByVal Message As String)
+
+    Public Username As String
+
+    Private ReadOnly client As TcpClient
+    Private ReadOnly parent As FrmBonus_point
+    Private ReadOnly readThread As Thread
+
+    Public Sub New(ByVal client As TcpClient, ByVal parent As FrmBonus_point)
+        Me.client = client
+        Me.parent = parent
+        Username = client.Client.RemoteEndPoint.ToString
+        readThread = New Thread(AddressOf DoRead)
+        readThread.IsBackground = True
+        readThread.Start()
+    End Sub
+
+    'Reads what the reader sends until it closes the connection
+    Private Sub DoRead()
+        Dim buffer(8191) As Byte
+        Try
+            Dim stream As NetworkStream = client.GetStream
+            Do
+                Dim count As Integer = stream.Read(buffer, 0, buffer.Length)
+                If count = 0 Then Exit Do
+                RaiseEvent dataReceived(Me, Encoding.UTF8.GetString(buffer, 0, count))
+            Loop
+        Catch ex As Exception
+        End Try
+        client.Close()
+        parent.removeClient(Me)
+    End Sub
+
+    Public Sub SendMessage(ByVal text As String)
+        Dim data() As Byte = Encoding.UTF8.GetBytes(text)
+        SyncLock client
+            client.GetStream.Write(data, 0, data.Length)
+        End SyncLock
+    End Sub
+
+End Class
