@@ -139,6 +139,6 @@ Public Class FrmCompatibility
     End Sub
 
     Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles USB_CheckBox.CheckedChanged
-        SaveSetting("Bonus_point", "StartUp", "USB_CheckBox", Not (USB_CheckBox.Checked))
+        SaveSetting("Bonus_point", "StartUp", "USB_CheckBox", USB_CheckBox.Checked)
     End Sub
 End Class
