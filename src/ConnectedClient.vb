@@ -11,7 +11,22 @@ Public Class ConnectedClient
         Public Queue As String
     End Class
 
-    Public Event dataReceived(ByVal sender As ConnectedClient, ByVal Message As String)
+    Public Delegate Sub dataReceivedEventHandler(ByVal sender As ConnectedClient, ByVal Message As String)
+    Private dataReceivedHandlers As dataReceivedEventHandler
+
+    'Reading starts once the form handles what is read, so nothing the reader sends first is lost
+    Public Custom Event dataReceived As dataReceivedEventHandler
+        AddHandler(ByVal value As dataReceivedEventHandler)
+            dataReceivedHandlers = CType([Delegate].Combine(dataReceivedHandlers, value), dataReceivedEventHandler)
+            If Not readThread.IsAlive Then readThread.Start()
+        End AddHandler
+        RemoveHandler(ByVal value As dataReceivedEventHandler)
+            dataReceivedHandlers = CType([Delegate].Remove(dataReceivedHandlers, value), dataReceivedEventHandler)
+        End RemoveHandler
+        RaiseEvent(ByVal sender As ConnectedClient, ByVal Message As String)
+            If dataReceivedHandlers IsNot Nothing Then dataReceivedHandlers(sender, Message)
+        End RaiseEvent
+    End Event
 
     Public Username As String
 
@@ -25,7 +40,6 @@ Public Class ConnectedClient
         Username = client.Client.RemoteEndPoint.ToString
         readThread = New Thread(AddressOf DoRead)
         readThread.IsBackground = True
-        readThread.Start()
     End Sub
 
     'Reads what the reader sends until it closes the connection

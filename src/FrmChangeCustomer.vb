@@ -19,7 +19,7 @@ Public Class FrmChangeCustomer
         Dim words As String() = Split(RT, "|")
 
         Dim BonusLiter As String = GetSetting("Bonus_point", "StartUp", "Bonus", "0")
-        i = words(4)
+        i = Val(words(4))
         If words.Count >= 2 Then
             If i >= BonusLiter Then
                 Beep()

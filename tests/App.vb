@@ -152,8 +152,14 @@ Friend Module App
         Return OnUi(Function() GetSetting("Bonus_point", "StartUp", key))
     End Function
 
+    Public Function SettingIs(ByVal key As String, ByVal value As String) As Boolean
+        Return Eventually(Function() GetSetting("Bonus_point", "StartUp", key) = value)
+    End Function
+
+    'Mono's registry may answer the old value for a moment after a change: wait until it reads back
     Public Sub Setting(ByVal key As String, ByVal value As String)
         OnUi(Sub() SaveSetting("Bonus_point", "StartUp", key, value))
+        Assert.True(SettingIs(key, value))
     End Sub
 
     Public Function Lines(ByVal list As ListBox) As List(Of String)

@@ -37,7 +37,7 @@ Public Class CustomerTests
                             Forms.FrmSearchCustomer.Close()
                         End Sub)
         Assert.Equal({"Δεν υπάρχουν εγγραφές με αυτά τα στοιχεία."}, messages)
-        Assert.Equal("Nobody", Setting("Search_Surname"))
+        Assert.True(SettingIs("Search_Surname", "Nobody"))
     End Sub
 
     <Fact>
@@ -55,8 +55,8 @@ Public Class CustomerTests
                      .ButtonSave.PerformClick()
                  End With
              End Sub)
-        Assert.Equal("Diesel", Setting("Product1"))
-        Assert.Equal("0", Setting("Points2"))
+        Assert.True(SettingIs("Product1", "Diesel"))
+        Assert.True(SettingIs("Points2", "0"))
         Assert.Equal("OPERATOR01", OnUi(Function() Main.RFID_user(0)))
         Assert.Equal("Maria", OnUi(Function() Main.Name_user(0)))
     End Sub
@@ -96,20 +96,20 @@ Public Class CustomerTests
                  Forms.FrmCompatibility.USB_CheckBox.Checked = True
                  Forms.FrmCompatibility.Button1.PerformClick()
              End Sub)
-        Assert.True(CBool(Setting("USB_CheckBox")))
-        Assert.True(CBool(Setting("CheckCRC")))
+        Assert.True(SettingIs("USB_CheckBox", "True"))
+        Assert.True(SettingIs("CheckCRC", "True"))
         OnUi(Sub()
                  Main.CompatibilityToolStripMenuItem.PerformClick()
                  Assert.True(Forms.FrmCompatibility.USB_CheckBox.Checked)
                  Forms.FrmCompatibility.Button1.PerformClick()
              End Sub)
-        Assert.True(CBool(Setting("USB_CheckBox")))
+        Assert.True(SettingIs("USB_CheckBox", "True"))
     End Sub
 
     <Fact>
     Public Sub BackupOnCloseCopiesTheDatabase()
         Dim backup As String = Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData) & "/Seltatro/_bup/Customers.db"
-        App.Start()
+        Setting("RadioElvis", "False")
         If IO.File.Exists(backup) Then IO.File.Delete(backup)
         Dim closing As FrmBonus_point = OnUi(Function() New FrmBonus_point)
         OnUi(Sub() closing.Show())

@@ -1,0 +1,36 @@
+Public Class ChangeCustomerTests
+
+    Private Function ClickCustomer(ByVal card As String, ByVal answer As DialogResult) As List(Of String)
+        Find(card)
+        Return OnUi(Sub() ClickLine(Main.ListBox1, Main.ListBox1.Items.Count - 1), answer)
+    End Function
+
+    <Fact>
+    Public Sub PaysTheBonusFromTheCustomerWindowOnlyWhenAskedAndReached()
+        Register("PAY0000001", "Name", "Surname")
+        Setting("Bonus", "100")
+        ClickCustomer("PAY0000001", DialogResult.OK)
+        OnUi(Sub()
+                 Assert.Equal("Name", Forms.FrmChangeCustomer.TextBox_FirstName.Text)
+                 Forms.FrmChangeCustomer.TextBoxBonus.Text = "120"
+                 Forms.FrmChangeCustomer.ButtonChange.PerformClick()
+             End Sub)
+        Assert.Equal("120", Customer("PAY0000001").Bonus)
+
+        Dim offered As List(Of String) = ClickCustomer("PAY0000001", DialogResult.Cancel)
+        Assert.Equal({"This customer has 120points of bonus!" & vbLf & "Do you want to pay the Bonus?"}, offered)
+        Assert.Equal("120", Customer("PAY0000001").Bonus)
+
+        Dim paid As List(Of String) = ClickCustomer("PAY0000001", DialogResult.OK)
+        Assert.Equal("Payment of 100 points saved" & vbLf & "To customer Name Surname", paid(1))
+        Assert.Equal("20", Customer("PAY0000001").Bonus)
+        Dim payments As New List(Of structDBTransaction)
+        Dim db As New dbManagement("c:\bonus_point\MyDB\Customers.db;")
+        db.GetFromDBTransaction("WHERE CustomerAA=" & Customer("PAY0000001").AA, payments)
+        Assert.Equal({"Name Surname", "100", "20", "From PC"}, {payments.Single.CustomerName, CStr(payments.Single.PaidBonus), CStr(payments.Single.RemainBonus), payments.Single.User})
+
+        Assert.Empty(ClickCustomer("PAY0000001", DialogResult.OK))
+        Assert.Equal("20", OnUi(Function() Forms.FrmChangeCustomer.TextBoxBonus.Text))
+    End Sub
+
+End Class
