@@ -165,11 +165,15 @@ Public Class UsbDeviceTests
     <Fact>
     Public Sub TestPrintTurnsTheButtonGreenOnOkAndRedWithout()
         Dim tickets As Integer = Terminal.Packets(&HA5).Count
+        Setting("ComboEncoding", "Greek Windows 1253")
         Assert.Equal(Color.SpringGreen, OnUi(Function()
                                                  Main.ButTerminalTestPrint.PerformClick()
                                                  Return Main.ButTerminalTestPrint.BackColor
                                              End Function))
+        Setting("ComboEncoding", "Normal English")
         Assert.Contains("Testing Print", Terminal.Packets(&HA5)(tickets))
+        Dim greek() As Byte = System.Text.Encoding.UTF8.GetBytes("Δοκιμαστικη Εκτυπωση")
+        Assert.Contains(System.Text.Encoding.GetEncoding(28591).GetString(greek), Terminal.Packets(&HA5)(tickets))
         Terminal.Answering = False
         Try
             Assert.Equal(Color.Red, OnUi(Function()
