@@ -8,7 +8,6 @@ Public Module modMyFTDI
 
     Public Enum EnumListDevices
         FTDI_LIST_BY_NUMBER_ONLY
-        FTDI_LIST_BY_INDEX
     End Enum
 
     Public TotalDevices As Integer
@@ -17,7 +16,7 @@ Public Module modMyFTDI
     'Read timeout (ms) of each device index, applied when the device is opened
     Private ReadOnly ReadTimeouts As New Dictionary(Of Integer, Integer)
 
-    Public Function Describe(ByVal status As Integer) As String
+    Private Function Describe(ByVal status As Integer) As String
         Select Case status
             Case D2XX.FT_OK : Return "FT_OK"
             Case D2XX.FT_INVALID_HANDLE : Return "FT_INVALID_HANDLE"
