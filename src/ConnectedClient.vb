@@ -18,7 +18,7 @@ Public Class ConnectedClient
     Public Custom Event dataReceived As dataReceivedEventHandler
         AddHandler(ByVal value As dataReceivedEventHandler)
             dataReceivedHandlers = CType([Delegate].Combine(dataReceivedHandlers, value), dataReceivedEventHandler)
-            If Not readThread.IsAlive Then readThread.Start()
+            If (readThread.ThreadState And ThreadState.Unstarted) <> 0 Then readThread.Start()
         End AddHandler
         RemoveHandler(ByVal value As dataReceivedEventHandler)
             dataReceivedHandlers = CType([Delegate].Remove(dataReceivedHandlers, value), dataReceivedEventHandler)

@@ -147,6 +147,15 @@ Friend Module App
         Return found.Single
     End Function
 
+    'The bonus payments recorded for a customer
+    Public Function Payments(ByVal card As String) As List(Of structDBTransaction)
+        Dim found As New List(Of structDBTransaction)
+        Dim db As New dbManagement("c:\bonus_point\MyDB\Customers.db;")
+        db.GetFromDBTransaction("WHERE CustomerAA=" & Customer(card).AA, found)
+        db.CloseConnection()
+        Return found
+    End Function
+
     'Settings are read and written on the UI thread, as the program does
     Public Function Setting(ByVal key As String) As String
         Return OnUi(Function() GetSetting("Bonus_point", "StartUp", key))

@@ -24,9 +24,7 @@ Public Class ChangeCustomerTests
         Dim paid As List(Of String) = ClickCustomer("PAY0000001", DialogResult.OK)
         Assert.Equal("Payment of 100 points saved" & vbLf & "To customer Name Surname", paid(1))
         Assert.Equal("20", Customer("PAY0000001").Bonus)
-        Dim payments As New List(Of structDBTransaction)
-        Dim db As New dbManagement("c:\bonus_point\MyDB\Customers.db;")
-        db.GetFromDBTransaction("WHERE CustomerAA=" & Customer("PAY0000001").AA, payments)
+        Dim payments As List(Of structDBTransaction) = App.Payments("PAY0000001")
         Assert.Equal({"Name Surname", "100", "20", "From PC"}, {payments.Single.CustomerName, CStr(payments.Single.PaidBonus), CStr(payments.Single.RemainBonus), payments.Single.User})
 
         Assert.Empty(ClickCustomer("PAY0000001", DialogResult.OK))

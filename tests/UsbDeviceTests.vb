@@ -130,10 +130,7 @@ Public Class UsbDeviceTests
         Key(&H13, "PAID 100 POINTS|SAVING...")
         Assert.Equal("150", Customer("WIN0000001").Bonus)
         Assert.Equal(printed + 1, Terminal.Packets(&HA5).Count)
-        Dim payments As New List(Of structDBTransaction)
-        Dim db As New dbManagement("c:\bonus_point\MyDB\Customers.db;")
-        db.GetFromDBTransaction("WHERE CustomerAA=" & Customer("WIN0000001").AA & " AND PaidBonus=300", payments)
-        Assert.Equal("Lena Stavrou", payments.Single.CustomerName)
+        Assert.Equal("Lena Stavrou", Payments("WIN0000001").Single(Function(p) p.PaidBonus = 300).CustomerName)
     End Sub
 
     <Fact>
