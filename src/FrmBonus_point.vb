@@ -452,7 +452,7 @@ Public Class FrmBonus_point
 
         LenghtOfData = TerminalStringMessage.Length
 
-        TerminalStringMessage = Chr(0) & Chr(LenghtOfData) & TerminalStringMessage
+        TerminalStringMessage = Chr(LenghtOfData \ 256) & Chr(LenghtOfData Mod 256) & TerminalStringMessage
         Dim SendData As String = Chr(&HA) & "U" & Chr(&HAA) & Chr(&H1) & Chr(&HA5) & TerminalStringMessage & Chr(&H4)
 
         modMyFTDI.SendData(lngHandle_terminal, SendData)
@@ -497,7 +497,7 @@ Public Class FrmBonus_point
 
         LenghtOfData = TerminalStringMessage.Length
 
-        TerminalStringMessage = Chr(0) & Chr(LenghtOfData) & TerminalStringMessage
+        TerminalStringMessage = Chr(LenghtOfData \ 256) & Chr(LenghtOfData Mod 256) & TerminalStringMessage
         Dim SendData As String = Chr(&HA) & "U" & Chr(&HAA) & Chr(&H1) & Chr(&HA5) & TerminalStringMessage & Chr(&H4)
 
         modMyFTDI.SendData(lngHandle_terminal, SendData)
@@ -534,7 +534,7 @@ Public Class FrmBonus_point
 
         LenghtOfData = TerminalStringMessage.Length
 
-        TerminalStringMessage = Chr(0) & Chr(LenghtOfData) & TerminalStringMessage
+        TerminalStringMessage = Chr(LenghtOfData \ 256) & Chr(LenghtOfData Mod 256) & TerminalStringMessage
         Dim SendData As String = Chr(&HA) & "U" & Chr(&HAA) & Chr(&H1) & Chr(&HA5) & TerminalStringMessage & Chr(&H4)
 
         modMyFTDI.SendData(lngHandle_terminal, SendData)

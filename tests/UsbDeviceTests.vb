@@ -96,6 +96,7 @@ Public Class UsbDeviceTests
         Setting("Points1", "20")
         Setting("Price_lit1", "2")
         Setting("Bonus", "100000")
+        Setting("TextBoxCompany", "Petrol Athens " & New String("-"c, 200))
         Dim printed As Integer = Terminal.Packets(&HA5).Count
 
         Card("BUY0000001", "EVA|PAPPA")
@@ -104,13 +105,19 @@ Public Class UsbDeviceTests
         Key(2, "DIESEL|LITERS: 2")
         Key(0, "DIESEL|LITERS: 20")
         Key(&H13, "SAVED|BONUS: 400")
+        Assert.True(Shows("TERMINAL|READY!", Terminal.Screens.Count - 1))
+        Setting("TextBoxCompany", "Company Info")
 
         Assert.True(Eventually(Function() Lines(Main.ListBox1).Any(Function(l) l.StartsWith("Pappa Eva at: ") AndAlso l.EndsWith(" --> got bonus: 400"))))
         Dim bought As structCustomers = Customer("BUY0000001")
         Assert.Equal({"400", "20", "40"}, {bought.Bonus, CStr(bought.Liters), CStr(bought.Amount)})
         Assert.Equal({"XYZ-9876", before.Outputs}, {bought.CarNumber, bought.Outputs})
         Assert.Equal(printed + 1, Terminal.Packets(&HA5).Count)
-        Assert.Contains("400", Terminal.Packets(&HA5).Last)
+        'A ticket over 255 characters: its two length bytes, high byte first, count what follows up to the 04
+        Dim ticket As String = Terminal.Packets(&HA5).Last
+        Assert.Contains("400", ticket)
+        Assert.Equal(ticket.Length - 3, AscW(ticket(0)) * 256 + AscW(ticket(1)))
+        Assert.True(ticket.Length > 258 AndAlso AscW(ticket(0)) > 0)
     End Sub
 
     <Fact>
