@@ -348,8 +348,7 @@ Public Module AllPublics
         Public Property FuelingID As Integer = 0
         ''' <summary>
         ''' The Integer is kept in a String field. Set stores its text and Get converts it back.
-        ''' Reading before any set converts "", which throws InvalidCastException, so set before
-        ''' reading.
+        ''' Before any set it reads 0.
         ''' </summary>
         Public Property InvoiceID As Integer
             Set(value As Integer)
@@ -364,7 +363,7 @@ Public Module AllPublics
         Public Property PaymentType As Integer = 0
         Public Property PrintingWidth As Integer = 0
 
-        Private InvoiceIDFiled As String = ""
+        Private InvoiceIDFiled As String = "0"
 
     End Class
     Public Class clsOPTResponce
@@ -465,6 +464,7 @@ Public Module AllPublics
             Return New clsVerga With {.Enable = Me.Enable,
                                       .ID = Me.ID,
                                       .Notes = Me.Notes,
+                                      .Offset = Me.Offset,
                                       .Product_mm = Me.Product_mm,
                                       .SerialNumber = Me.SerialNumber,
                                       .Temperature = Me.Temperature,
@@ -512,6 +512,7 @@ Public Module AllPublics
                                      .Product = Me.Product,
                                      .TankCode = Me.TankCode,
                                      .TankStatus = Me.TankStatus,
+                                     .Uncertainty = Me.Uncertainty,
                                      .Verga = Me.Verga,
                                      .VolumeError = Me.VolumeError,
                                      .VolumeErrorCounter = Me.VolumeErrorCounter,
@@ -567,6 +568,7 @@ Public Module AllPublics
                                       .Price = Me.Price,
                                       .PriceUpdate = Me.PriceUpdate,
                                       .PrintInvoice = Me.PrintInvoice,
+                                      .PumpNumber = Me.PumpNumber,
                                       .PumpType = Me.PumpType,
                                       .ReceiptEnable = Me.ReceiptEnable,
                                       .ScreenPlace = Me.ScreenPlace,
@@ -1091,7 +1093,7 @@ Public Module AllPublics
         ''' XmlSerializer writes this list as an F_SERIAL_NO element, with each item as an
         ''' F_SerNumbersPerFuelType element inside it.
         ''' </summary>
-        <XmlArray(Order:=21)>
+        <XmlArray>
         <XmlArrayItem("F_SerNumbersPerFuelType", IsNullable:=False)>
         Public Property F_SERIAL_NO As List(Of clsSerialsPerFuel)
         Public Property F_AFM As String = ""

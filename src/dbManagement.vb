@@ -151,6 +151,7 @@ Public Class dbManagement
             .Version = 3
             .ConnectionString = ConnAtrib.DataSource
         End With
+        MyConn.Close()
         MyConn.ConnectionString = ConnAtrib.ConnectionString
 
         Try
@@ -161,7 +162,7 @@ Public Class dbManagement
             ConnectionSuccess = False
         End Try
 
-        MyConn.ChangePassword(Pass)
+        If ConnectionSuccess AndAlso Pass <> "" Then MyConn.ChangePassword(Pass)
 
         If ConnectionSuccess Then
 
@@ -489,7 +490,7 @@ Public Class dbManagement
         Dim myCMD As SQLiteCommand = MyConn.CreateCommand()
         myCMD.CommandText = "SELECT * FROM " & strTableName
         Try
-            myCMD.ExecuteReader()
+            myCMD.ExecuteReader().Close()
             Return True
         Catch ex As Exception
             Return False
@@ -545,8 +546,8 @@ Public Class dbManagement
         Try
             AddRecordVolumetricData = myCMD.ExecuteNonQuery()
         Catch ex As Exception
-            myCMD.Transaction.Rollback()
-            AddRecordVolumetricData = False
+            If myCMD.Transaction IsNot Nothing Then myCMD.Transaction.Rollback()
+            Return False
         End Try
 
         For i As Integer = 0 To topicVolumetricPoints.Count - 1
@@ -571,8 +572,9 @@ Public Class dbManagement
             Try
                 AddRecordVolumetricData = myCMD.ExecuteNonQuery
             Catch ex As Exception
-                myCMD.Transaction.Rollback()
-                AddRecordVolumetricData = False
+                myCMD.CommandText = "rollback"
+                If Not MyConn.AutoCommit Then myCMD.ExecuteNonQuery()
+                Return False
             End Try
 
 
@@ -582,7 +584,8 @@ Public Class dbManagement
         Try
             AddRecordVolumetricData = myCMD.ExecuteNonQuery
         Catch ex As Exception
-            myCMD.Transaction.Rollback()
+            myCMD.CommandText = "rollback"
+            If Not MyConn.AutoCommit Then myCMD.ExecuteNonQuery()
             AddRecordVolumetricData = False
         End Try
 
@@ -608,7 +611,7 @@ Public Class dbManagement
         Try
             Return myCMD.ExecuteNonQuery
         Catch ex As Exception
-            myCMD.Transaction.Rollback()
+            If myCMD.Transaction IsNot Nothing Then myCMD.Transaction.Rollback()
             Return False
         End Try
 
@@ -632,11 +635,11 @@ Public Class dbManagement
                                     "','" & SqlText(topicDelivery.Bonus) & _
                                     "','" & topicDelivery.Liters & _
                                     "','" & topicDelivery.Amount & _
-                                    "','" & topicDelivery.WinLimit & _
-                                    "','" & topicDelivery.WinPercent & _
-                                    "','" & topicDelivery.DaylyLimit & _
+                                    "','" & topicDelivery.WinLimit.ToString.Replace(",", ".") & _
+                                    "','" & topicDelivery.WinPercent.ToString.Replace(",", ".") & _
+                                    "','" & topicDelivery.DaylyLimit.ToString.Replace(",", ".") & _
                                     "','" & topicDelivery.DaylyTime & _
-                                    "','" & topicDelivery.DaylyLiters & _
+                                    "','" & topicDelivery.DaylyLiters.ToString.Replace(",", ".") & _
                                     "','" & SqlText(topicDelivery.Outputs) & _
                                     "','" & SqlText(topicDelivery.Notes) & _
                                     "')"
@@ -654,11 +657,11 @@ Public Class dbManagement
                                     "', Bonus = '" & SqlText(topicDelivery.Bonus) & _
                                     "', Liters = '" & topicDelivery.Liters & _
                                     "', Amount = '" & topicDelivery.Amount & _
-                                    "', WinLimit = '" & topicDelivery.WinLimit & _
-                                    "', WinPercent = '" & topicDelivery.WinPercent & _
-                                    "', DaylyLimit = '" & topicDelivery.DaylyLimit & _
+                                    "', WinLimit = '" & topicDelivery.WinLimit.ToString.Replace(",", ".") & _
+                                    "', WinPercent = '" & topicDelivery.WinPercent.ToString.Replace(",", ".") & _
+                                    "', DaylyLimit = '" & topicDelivery.DaylyLimit.ToString.Replace(",", ".") & _
                                     "', DaylyTime = '" & topicDelivery.DaylyTime & _
-                                    "', DaylyLiters = '" & topicDelivery.DaylyLiters & _
+                                    "', DaylyLiters = '" & topicDelivery.DaylyLiters.ToString.Replace(",", ".") & _
                                     "', Outputs = '" & SqlText(topicDelivery.Outputs) & _
                                     "', Notes = '" & SqlText(topicDelivery.Notes) & _
                                     "' WHERE AA =" & topicDelivery.AA
@@ -667,7 +670,7 @@ Public Class dbManagement
         Try
             Return myCMD.ExecuteNonQuery
         Catch ex As Exception
-            myCMD.Transaction.Rollback()
+            If myCMD.Transaction IsNot Nothing Then myCMD.Transaction.Rollback()
             Return False
         End Try
 
@@ -703,7 +706,7 @@ Public Class dbManagement
         Try
             Return myCMD.ExecuteNonQuery
         Catch ex As Exception
-            myCMD.Transaction.Rollback()
+            If myCMD.Transaction IsNot Nothing Then myCMD.Transaction.Rollback()
             Return False
         End Try
 
@@ -745,7 +748,7 @@ Public Class dbManagement
         Try
             Return myCMD.ExecuteNonQuery
         Catch ex As Exception
-            myCMD.Transaction.Rollback()
+            If myCMD.Transaction IsNot Nothing Then myCMD.Transaction.Rollback()
             Return False
         End Try
 
@@ -1252,6 +1255,7 @@ Public Class dbManagement
                     GetFromDBregistration = False
                 End Try
             End While
+            myReader.Close()
 
         Catch ex As Exception
             GetFromDBregistration = False
@@ -1295,6 +1299,7 @@ Public Class dbManagement
                     GetFromDBTransaction = False
                 End Try
             End While
+            myReader.Close()
 
         Catch ex As Exception
             GetFromDBTransaction = False
@@ -1335,7 +1340,11 @@ Public Class dbManagement
                     NewCustomer.Bonus = myReader("Bonus")
                     NewCustomer.Liters = myReader("Liters")
                     NewCustomer.Amount = myReader("Amount")
-                    NewCustomer.Amount = myReader("Amount")
+                    NewCustomer.WinLimit = myReader("WinLimit")
+                    NewCustomer.WinPercent = myReader("WinPercent")
+                    NewCustomer.DaylyLimit = myReader("DaylyLimit")
+                    NewCustomer.DaylyTime = myReader("DaylyTime")
+                    NewCustomer.DaylyLiters = myReader("DaylyLiters")
                     If Not IsDBNull(myReader("Outputs")) Then
                         NewCustomer.Outputs = myReader("Outputs")
                     End If
@@ -1351,6 +1360,7 @@ Public Class dbManagement
                     GetFromCustomers = False
                 End Try
             End While
+            myReader.Close()
 
         Catch ex As Exception
             GetFromCustomers = False
@@ -1392,7 +1402,7 @@ Public Class dbManagement
                     NewReceipt.RealRestOfTank15 = myReader("RealRestOfTank15")
                     NewReceipt.Uncertainty = myReader("Uncertainty")
                     NewReceipt.Temperature = myReader("Temperature")
-                    NewReceipt.Tank.Density = myReader("Density")
+                    NewReceipt.Density = myReader("Density")
                     NewReceipt.Notes = myReader("Notes")
 
                     dbReceiptList.Add(NewReceipt)
@@ -1403,6 +1413,7 @@ Public Class dbManagement
                     GetFromReceipt = False
                 End Try
             End While
+            myReader.Close()
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -1451,6 +1462,7 @@ Public Class dbManagement
                     GetFromBulletin = False
                 End Try
             End While
+            myReader.Close()
 
         Catch ex As Exception
             GetFromBulletin = False
@@ -1512,6 +1524,7 @@ Public Class dbManagement
                     GetFromEvents = False
                 End Try
             End While
+            myReader.Close()
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -1564,6 +1577,7 @@ Public Class dbManagement
                     GetFromBalances = False
                 End Try
             End While
+            myReader.Close()
 
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "ERROR")
@@ -1606,6 +1620,7 @@ Public Class dbManagement
                     GetFromDeltia = False
                 End Try
             End While
+            myReader.Close()
 
         Catch ex As Exception
             GetFromDeltia = False
@@ -1648,6 +1663,7 @@ Public Class dbManagement
                     GetFromParalabiStart = False
                 End Try
             End While
+            myReader.Close()
 
         Catch ex As Exception
             GetFromParalabiStart = False
@@ -1685,6 +1701,7 @@ Public Class dbManagement
                     GetFromVolumetricData = False
                 End Try
             End While
+            myReader.Close()
 
         Catch ex As Exception
             GetFromVolumetricData = False
@@ -1724,7 +1741,7 @@ Public Class dbManagement
 
         If CloseConnection() Then
             Try
-                My.Computer.FileSystem.DeleteFile(dbConsole & "\dbConsole.db", _
+                My.Computer.FileSystem.DeleteFile(dbConsole & "\Customers.db", _
              Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, _
              Microsoft.VisualBasic.FileIO.RecycleOption.SendToRecycleBin, _
              Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
@@ -1735,7 +1752,7 @@ Public Class dbManagement
 
             Try
                 My.Computer.FileSystem.CopyFile( _
-           dbBackup & "\dbConsole.db", dbConsole & "\dbConsole.db", Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+           dbBackup & "\Customers.db", dbConsole & "\Customers.db", Microsoft.VisualBasic.FileIO.UIOption.AllDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
                 Return True
             Catch ex As Exception
                 Return False
