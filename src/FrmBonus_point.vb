@@ -204,7 +204,7 @@ Public Class FrmBonus_point
             AddHandler conn.dataReceived, AddressOf MessageReceived
             clients.Add(conn)
 
-            EthernetClientPic.Image = My.Resources.ledCornerGreen
+            Me.Invoke(CType(Sub() EthernetClientPic.Image = My.Resources.ledCornerGreen, MethodInvoker))
         End While
     End Sub
 
@@ -272,8 +272,8 @@ Public Class FrmBonus_point
                 Dim structCustomers As New List(Of structCustomers)
 
                 If Len(data.Key) = 10 Then
-                    GetRFID = "WHERE RFID='" & Replace(data.Key, "'", "''") & "'"
-                    MyDB.GetFromCustomers(GetRFID, structCustomers)
+                    Dim ReaderRFID As String = "WHERE RFID='" & Replace(data.Key, "'", "''") & "'"
+                    MyDB.GetFromCustomers(ReaderRFID, structCustomers)
                 Else
                     Exit Sub
                 End If
@@ -419,7 +419,7 @@ Public Class FrmBonus_point
                 Encode = textbuffer
 
             Case Else
-                If EncodingType = "Greek Windows 1253" Then PRINTER_WIN_Encoding = Encoding.GetEncoding("utf-8")
+                If EncodingType = "Greek Windows 1253" Then PRINTER_WIN_Encoding = Encoding.GetEncoding(1253)
                 If EncodingType = "Greek Dos 737" Then PRINTER_DOS_Encoding = Encoding.GetEncoding(737)
 
                 Dim PRINTER_Encoding As Encoding = If(EncodingType = "Greek Windows 1253", PRINTER_WIN_Encoding, PRINTER_DOS_Encoding)
@@ -1107,8 +1107,8 @@ wait_number:
         End If
 
         LabelTerminal = GetSetting("Bonus_point", "StartUp", "Product" & TerminalKey1, "Nothing..")
-        Dim Litro_point As String = GetSetting("Bonus_point", "StartUp", "Points" & TerminalKey1, "")
-        Dim Litro_Price As Decimal = GetSetting("Bonus_point", "StartUp", "Price_lit" & TerminalKey1, "")
+        Dim Litro_point As String = GetSetting("Bonus_point", "StartUp", "Points" & TerminalKey1, "0")
+        Dim Litro_Price As Decimal = GetSetting("Bonus_point", "StartUp", "Price_lit" & TerminalKey1, "0")
 
         Send_Message_Terminal(LabelTerminal, "Liters: ")
         If Cursor Then Send_Cursor_Terminal(&HC8, True)
@@ -1128,7 +1128,7 @@ wait_number:
                     Total_Liters = structCustomers(0).Liters
                     Total_Bonus = structCustomers(0).Bonus
                     Total_Amount = structCustomers(0).Amount
-                    Dim dlt As Integer = Convert.ToInt32(Convert.ToDecimal(Key_Get_Rfid))
+                    Dim dlt As Integer = Convert.ToInt32(Val(Key_Get_Rfid))
                     Total_Liters = Convert.ToString(Convert.ToInt32(Convert.ToDecimal(Total_Liters)) + dlt)
                     Dim shuffledouble As Decimal = Convert.ToDecimal(Litro_point)
                     Dim AmountNow As Integer = Convert.ToInt32(Convert.ToDecimal(Total_Amount))
@@ -1494,8 +1494,11 @@ read_file2:
                 xrTransactions = XmlReader.Create(fullfile, New XmlReaderSettings())
 
                 Dim Document_dataset As New DataSet                                            ' Create new Dataset
-                Document_dataset.ReadXml(xrTransactions)                                         ' Read XML to Dataset
-                xrTransactions.Close()
+                Try
+                    Document_dataset.ReadXml(xrTransactions)                                     ' Read XML to Dataset
+                Finally
+                    xrTransactions.Close()
+                End Try
                 Dim Document_dataview As New DataView(Document_dataset.Tables(0))          ' Create dataview
                 Dim Records_Dataview As Integer = Document_dataview.Count   ' Get numbers of records of dataview
 

@@ -63,6 +63,7 @@ Public Class FrmChangeCustomer
 
             Else
                 MsgBox("Σφάλμα ανάγνωσης...", MsgBoxStyle.Critical, "ΣΦΑΛΜΑ")
+                Exit Sub
 
             End If
             Dim serializer As XmlSerializer
@@ -91,12 +92,12 @@ Public Class FrmChangeCustomer
             CheckReader7.Checked = deserializedPerson.CheckReaders(6)
             CheckReader8.Checked = deserializedPerson.CheckReaders(7)
 
-            Dim ReadText2 As String
+            Dim ReadText2 As String = Getdata
             Dim reader2 As StringReader
             reader2 = New StringReader(ReadText2)
             Dim deserializedPerson2 As OutputData
             deserializedPerson2 = CType(serializer.Deserialize(reader2), OutputData)
-            reader.Close()
+            reader2.Close()
 
 
 

@@ -182,11 +182,11 @@ Partial Class FrmCompatibility
         'USB_CheckBox
         '
         Me.USB_CheckBox.AutoSize = True
-        Me.USB_CheckBox.Location = New System.Drawing.Point(17, 184)
+        Me.USB_CheckBox.Location = New System.Drawing.Point(17, 121)
         Me.USB_CheckBox.Name = "USB_CheckBox"
         Me.USB_CheckBox.Size = New System.Drawing.Size(92, 17)
         Me.USB_CheckBox.TabIndex = 10
-        Me.USB_CheckBox.Text = "Cursor Enable"
+        Me.USB_CheckBox.Text = "USB Enable"
         Me.USB_CheckBox.UseVisualStyleBackColor = True
         '
         'FrmCompatibility

@@ -278,15 +278,15 @@ Public Class FrmPointOptions
             File_name = Me.ImportFileTextBox.Text
             Me.ListBoxImport.Items.Clear()
 
-            ' When the file is missing, End_ stays 0 and the record loop below runs no times.
+            ' A missing file is reported and nothing is offered for recording.
             If IO.File.Exists(File_name) Then
-                Dim MyFile As String = New IO.StreamReader(File_name, System.Text.Encoding.Default, True).ReadToEnd()
-                Dim remove() = MyFile.Split(Environment.NewLine)
+                Dim MyFile As String = IO.File.ReadAllText(File_name, System.Text.Encoding.Default)
+                Dim remove() = (MyFile.TrimEnd(ControlChars.Cr, ControlChars.Lf) & vbLf).Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
                 Dim remove_ As String
                 Dim Data_() As String
-                ' Example: a header plus 3 data lines ending in a newline splits into 5 pieces, so
-                ' End_ = 4 and WorkArr gets rows 0-2. The last piece, after the final newline, is
-                ' never read.
+                ' Example: a header plus 3 data lines, ended here with one newline, splits into 5
+                ' pieces, so End_ = 4 and WorkArr gets rows 0-2. The last piece, after the final
+                ' newline, is never read.
                 End_ = UBound(remove)
                 ' The header's field count fixes Column for every row. A data row with fewer
                 ' fields makes Data_(j) throw.
@@ -299,7 +299,7 @@ Public Class FrmPointOptions
                 ' after the header.
                 For i = 1 To End_ - 1
                     Data_ = remove(i).Split(";")
-                    For j = 0 To Column - 1
+                    For j = 0 To Column
                         WorkArr(i - 1, j) = Data_(j)
                     Next j
                 Next i
@@ -313,10 +313,12 @@ Public Class FrmPointOptions
                 Next i
 
 
+            Else
+                MsgBox("File not found: " & File_name, MsgBoxStyle.Critical, "ERROR")
+                Exit Sub
             End If
 
-            ' End_ - 1 is the count of data lines when the file ends with a newline. This is 3 in
-            ' the example above.
+            ' End_ - 1 is the count of data lines. This is 3 in the example above.
             If MessageBox.Show("Successfully inserted " & CStr(End_ - 1) & " lines" & vbCrLf & "Would you like to record in the DB? ", "Successful reading", MessageBoxButtons.YesNo, MessageBoxIcon.Question, _
                         MessageBoxDefaultButton.Button1) = DialogResult.Yes Then
 

@@ -31,4 +31,22 @@ Public Class ChangeCustomerTests
         Assert.Equal("20", OnUi(Function() Forms.FrmChangeCustomer.TextBoxBonus.Text))
     End Sub
 
+    <Fact>
+    Public Sub LoadsTheListedCustomersPermissionsOrSaysTheLineIsGone()
+        Register("CHG0000001", "Petros", "Load")
+        SavePermissions("CHG0000001", reader2:=True)
+        Setting("Bonus", "100")
+        Find("CHG0000001")
+        Dim messages As List(Of String) = OnUi(Sub()
+                                                   Main.ListBox1.SelectedIndex = Main.ListBox1.Items.Count - 1
+                                                   Forms.FrmChangeCustomer.Show()
+                                                   Forms.FrmChangeCustomer.load_data()
+                                                   Assert.True(Forms.FrmChangeCustomer.CheckReader2.Checked)
+                                                   Main.ListBox1.SelectedIndex = Main.ListBox1.Items.Add("[Customer] AA |999999|GONE000001|  Gone Away  -   Points |0")
+                                                   Forms.FrmChangeCustomer.load_data()
+                                                   Forms.FrmChangeCustomer.Close()
+                                               End Sub)
+        Assert.Equal({"Σφάλμα ανάγνωσης..."}, messages)
+    End Sub
+
 End Class

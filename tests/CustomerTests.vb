@@ -72,20 +72,31 @@ Public Class CustomerTests
                              row("Short", "Card", "IMP01") & vbLf)
         Dim messages As New List(Of String)
         Dim listed As List(Of String) = Nothing
-        OnUi(Sub()
-                 Main.PointOptionsToolStripMenuItem.PerformClick()
-                 Forms.FrmPointOptions.Tabs.SelectedTab = Forms.FrmPointOptions.ImportUsers
-                 Forms.FrmPointOptions.ImportFileTextBox.Text = file
-                 messages = OnUi(Sub() Forms.FrmPointOptions.ImportButton.PerformClick(), DialogResult.Yes)
-                 listed = Lines(Forms.FrmPointOptions.ListBoxImport)
-                 Forms.FrmPointOptions.Close()
-             End Sub)
+        Dim import As Action = Sub()
+                                   OnUi(Sub()
+                                            Main.PointOptionsToolStripMenuItem.PerformClick()
+                                            Forms.FrmPointOptions.Tabs.SelectedTab = Forms.FrmPointOptions.ImportUsers
+                                            Forms.FrmPointOptions.ImportFileTextBox.Text = file
+                                            messages = OnUi(Sub() Forms.FrmPointOptions.ImportButton.PerformClick(), DialogResult.Yes)
+                                            listed = Lines(Forms.FrmPointOptions.ListBoxImport)
+                                            Forms.FrmPointOptions.Close()
+                                        End Sub)
+                               End Sub
+        import()
         Assert.Equal({"Successfully inserted 3 lines" & vbCrLf & "Would you like to record in the DB? "}, messages)
         Assert.Contains("The code RFID:IMP0000001 already exist...", listed)
         Assert.Contains("Empty RFID of Short is not allowed...", listed)
         Assert.Equal("Total records: 1", listed.Last)
         Dim imported As structCustomers = Customer("IMP0000002")
         Assert.Equal({"Giorgos", "Import", "Odos 1", "CAR-Giorgos"}, {imported.Name, imported.Surname, imported.Address, imported.CarNumber})
+
+        'The RFID as the header's last field, and a last line with no newline after it
+        IO.File.WriteAllText(file, "No;Name;Surname;A;B;C;Address;D;E;F;G;Car;H;I;RFID" & vbLf &
+                             row("Maria", "Last", "IMP0000003").TrimEnd(";"c) & vbLf & row("Petros", "Last", "IMP0000004").TrimEnd(";"c))
+        import()
+        Assert.Equal({"Successfully inserted 2 lines" & vbCrLf & "Would you like to record in the DB? "}, messages)
+        Assert.Equal("Total records: 2", listed.Last)
+        Assert.Equal({"Maria", "Petros"}, {Customer("IMP0000003").Name, Customer("IMP0000004").Name})
     End Sub
 
     <Fact>

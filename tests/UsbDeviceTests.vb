@@ -99,9 +99,18 @@ Public Class UsbDeviceTests
         Setting("TextBoxCompany", "Petrol Athens " & New String("-"c, 200))
         Dim printed As Integer = Terminal.Packets(&HA5).Count
 
+        Register("BUY0000002", "Other", "Reader")
+        SavePermissions("BUY0000002", reader2:=True)
+
         Card("BUY0000001", "EVA|PAPPA")
         Assert.True(Shows("CHOOSE PRODUCT|PRESS KEY 0~9", Terminal.Screens.Count - 1))
         Key(1, "DIESEL|LITERS:")
+        'A network reader's card while the terminal waits for the liters: the purchase stays Eva's
+        Using gate As New Net.Sockets.TcpClient("127.0.0.1", 1001)
+            Dim card() As Byte = System.Text.Encoding.UTF8.GetBytes("<RFID><Key>BUY0000002</Key><Reader>2</Reader><Time>10:00</Time></RFID>")
+            gate.GetStream.Write(card, 0, card.Length)
+            Assert.True(Eventually(Function() Lines(Main.ListBox1).Any(Function(l) l.Contains("|BUY0000002|  Other Reader"))))
+        End Using
         Key(2, "DIESEL|LITERS: 2")
         Key(0, "DIESEL|LITERS: 20")
         Key(&H13, "SAVED|BONUS: 400")
@@ -118,6 +127,18 @@ Public Class UsbDeviceTests
         Assert.Contains("400", ticket)
         Assert.Equal(ticket.Length - 3, AscW(ticket(0)) * 256 + AscW(ticket(1)))
         Assert.True(ticket.Length > 258 AndAlso AscW(ticket(0)) > 0)
+        Assert.Equal("0", Customer("BUY0000002").Bonus)
+
+        'Enter before any liters digit books none; a product key that was never set up gives no points
+        For Each product As Integer In {1, 0}
+            Card("BUY0000001", "EVA|PAPPA")
+            Assert.True(Shows("CHOOSE PRODUCT|PRESS KEY 0~9", Terminal.Screens.Count - 1))
+            Key(product, If(product = 1, "DIESEL|LITERS:", "NOTHING..|LITERS:"))
+            If product = 0 Then Key(5, "NOTHING..|LITERS: 5")
+            Key(&H13, "SAVED|BONUS: 400")
+            Assert.True(Shows("TERMINAL|READY!", Terminal.Screens.Count - 1))
+        Next
+        Assert.Equal({"400", "25"}, {Customer("BUY0000001").Bonus, CStr(Customer("BUY0000001").Liters)})
     End Sub
 
     <Fact>
@@ -176,7 +197,7 @@ Public Class UsbDeviceTests
                                              End Function))
         Setting("ComboEncoding", "Normal English")
         Assert.Contains("Testing Print", Terminal.Packets(&HA5)(tickets))
-        Dim greek() As Byte = System.Text.Encoding.UTF8.GetBytes("Δοκιμαστικη Εκτυπωση")
+        Dim greek() As Byte = System.Text.Encoding.GetEncoding(1253).GetBytes("Δοκιμαστικη Εκτυπωση")
         Assert.Contains(System.Text.Encoding.GetEncoding(28591).GetString(greek), Terminal.Packets(&HA5)(tickets))
         Terminal.Answering = False
         Try
