@@ -1214,7 +1214,7 @@ wait_number:
             .Bonus = TotalBonus
         End With
 
-        If MyDB.RecordBonusCust0mer(customerUpdate) Then
+        If MyDB.RecordBonusCustomer(customerUpdate) Then
             Dim transactionRecord As New structDBTransaction
             With transactionRecord
                 .AA = 0

@@ -591,20 +591,20 @@ Public Class dbManagement
 
     End Function
 
-    Public Function RecordBonusCust0mer(ByVal topicDelivery As AllPublics.structCustomers) As Boolean
+    Public Function RecordBonusCustomer(ByVal topicCustomer As AllPublics.structCustomers) As Boolean
         Dim myCMD As SQLiteCommand = MyConn.CreateCommand()
 
 
-        If topicDelivery.AA = 0 Then
+        If topicCustomer.AA = 0 Then
             myCMD.CommandText = "INSERT INTO Customers (ChangeTime,Bonus ) " & _
-                                    "VALUES ('" & topicDelivery.ChangeTime & _
-                                    "','" & SqlText(topicDelivery.Bonus) & _
+                                    "VALUES ('" & topicCustomer.ChangeTime & _
+                                    "','" & SqlText(topicCustomer.Bonus) & _
                                     "')"
         Else
             myCMD.CommandText = "UPDATE Customers SET " & _
-                                    "ChangeTime = '" & topicDelivery.ChangeTime & _
-                                    "', Bonus = '" & SqlText(topicDelivery.Bonus) & _
-                                    "' WHERE AA =" & topicDelivery.AA
+                                    "ChangeTime = '" & topicCustomer.ChangeTime & _
+                                    "', Bonus = '" & SqlText(topicCustomer.Bonus) & _
+                                    "' WHERE AA =" & topicCustomer.AA
         End If
 
 
@@ -618,53 +618,53 @@ Public Class dbManagement
 
     End Function
 
-    Public Function AddRecordCustomers(ByVal topicDelivery As AllPublics.structCustomers) As Boolean
+    Public Function AddRecordCustomers(ByVal topicCustomer As AllPublics.structCustomers) As Boolean
         Dim myCMD As SQLiteCommand = MyConn.CreateCommand()
 
-        If topicDelivery.AA = 0 Then
+        If topicCustomer.AA = 0 Then
             myCMD.CommandText = "INSERT INTO Customers (RecTime,ChangeTime,RFID,CarNumber,Name,Surname,Phone,Address,Email,Bonus,Liters,Amount,WinLimit,WinPercent,DaylyLimit,DaylyTime,DaylyLiters,Outputs,Notes ) " & _
-                                    "VALUES ('" & topicDelivery.RecTime & _
-                                    "','" & topicDelivery.ChangeTime & _
-                                    "','" & SqlText(topicDelivery.RFID) & _
-                                    "','" & SqlText(topicDelivery.CarNumber) & _
-                                    "','" & SqlText(topicDelivery.Name) & _
-                                    "','" & SqlText(topicDelivery.Surname) & _
-                                    "','" & SqlText(topicDelivery.Phone) & _
-                                    "','" & SqlText(topicDelivery.Address) & _
-                                    "','" & SqlText(topicDelivery.Email) & _
-                                    "','" & SqlText(topicDelivery.Bonus) & _
-                                    "','" & topicDelivery.Liters & _
-                                    "','" & topicDelivery.Amount & _
-                                    "','" & topicDelivery.WinLimit.ToString.Replace(",", ".") & _
-                                    "','" & topicDelivery.WinPercent.ToString.Replace(",", ".") & _
-                                    "','" & topicDelivery.DaylyLimit.ToString.Replace(",", ".") & _
-                                    "','" & topicDelivery.DaylyTime & _
-                                    "','" & topicDelivery.DaylyLiters.ToString.Replace(",", ".") & _
-                                    "','" & SqlText(topicDelivery.Outputs) & _
-                                    "','" & SqlText(topicDelivery.Notes) & _
+                                    "VALUES ('" & topicCustomer.RecTime & _
+                                    "','" & topicCustomer.ChangeTime & _
+                                    "','" & SqlText(topicCustomer.RFID) & _
+                                    "','" & SqlText(topicCustomer.CarNumber) & _
+                                    "','" & SqlText(topicCustomer.Name) & _
+                                    "','" & SqlText(topicCustomer.Surname) & _
+                                    "','" & SqlText(topicCustomer.Phone) & _
+                                    "','" & SqlText(topicCustomer.Address) & _
+                                    "','" & SqlText(topicCustomer.Email) & _
+                                    "','" & SqlText(topicCustomer.Bonus) & _
+                                    "','" & topicCustomer.Liters & _
+                                    "','" & topicCustomer.Amount & _
+                                    "','" & topicCustomer.WinLimit.ToString.Replace(",", ".") & _
+                                    "','" & topicCustomer.WinPercent.ToString.Replace(",", ".") & _
+                                    "','" & topicCustomer.DaylyLimit.ToString.Replace(",", ".") & _
+                                    "','" & topicCustomer.DaylyTime & _
+                                    "','" & topicCustomer.DaylyLiters.ToString.Replace(",", ".") & _
+                                    "','" & SqlText(topicCustomer.Outputs) & _
+                                    "','" & SqlText(topicCustomer.Notes) & _
                                     "')"
         Else
             myCMD.CommandText = "UPDATE Customers SET " & _
-                                    "RecTime = '" & topicDelivery.RecTime & _
-                                    "', ChangeTime = '" & topicDelivery.ChangeTime & _
-                                    "', RFID = '" & SqlText(topicDelivery.RFID) & _
-                                    "', CarNumber = '" & SqlText(topicDelivery.CarNumber) & _
-                                    "', Name = '" & SqlText(topicDelivery.Name) & _
-                                    "', Surname = '" & SqlText(topicDelivery.Surname) & _
-                                    "', Phone = '" & SqlText(topicDelivery.Phone) & _
-                                    "', Address = '" & SqlText(topicDelivery.Address) & _
-                                    "', Email = '" & SqlText(topicDelivery.Email) & _
-                                    "', Bonus = '" & SqlText(topicDelivery.Bonus) & _
-                                    "', Liters = '" & topicDelivery.Liters & _
-                                    "', Amount = '" & topicDelivery.Amount & _
-                                    "', WinLimit = '" & topicDelivery.WinLimit.ToString.Replace(",", ".") & _
-                                    "', WinPercent = '" & topicDelivery.WinPercent.ToString.Replace(",", ".") & _
-                                    "', DaylyLimit = '" & topicDelivery.DaylyLimit.ToString.Replace(",", ".") & _
-                                    "', DaylyTime = '" & topicDelivery.DaylyTime & _
-                                    "', DaylyLiters = '" & topicDelivery.DaylyLiters.ToString.Replace(",", ".") & _
-                                    "', Outputs = '" & SqlText(topicDelivery.Outputs) & _
-                                    "', Notes = '" & SqlText(topicDelivery.Notes) & _
-                                    "' WHERE AA =" & topicDelivery.AA
+                                    "RecTime = '" & topicCustomer.RecTime & _
+                                    "', ChangeTime = '" & topicCustomer.ChangeTime & _
+                                    "', RFID = '" & SqlText(topicCustomer.RFID) & _
+                                    "', CarNumber = '" & SqlText(topicCustomer.CarNumber) & _
+                                    "', Name = '" & SqlText(topicCustomer.Name) & _
+                                    "', Surname = '" & SqlText(topicCustomer.Surname) & _
+                                    "', Phone = '" & SqlText(topicCustomer.Phone) & _
+                                    "', Address = '" & SqlText(topicCustomer.Address) & _
+                                    "', Email = '" & SqlText(topicCustomer.Email) & _
+                                    "', Bonus = '" & SqlText(topicCustomer.Bonus) & _
+                                    "', Liters = '" & topicCustomer.Liters & _
+                                    "', Amount = '" & topicCustomer.Amount & _
+                                    "', WinLimit = '" & topicCustomer.WinLimit.ToString.Replace(",", ".") & _
+                                    "', WinPercent = '" & topicCustomer.WinPercent.ToString.Replace(",", ".") & _
+                                    "', DaylyLimit = '" & topicCustomer.DaylyLimit.ToString.Replace(",", ".") & _
+                                    "', DaylyTime = '" & topicCustomer.DaylyTime & _
+                                    "', DaylyLiters = '" & topicCustomer.DaylyLiters.ToString.Replace(",", ".") & _
+                                    "', Outputs = '" & SqlText(topicCustomer.Outputs) & _
+                                    "', Notes = '" & SqlText(topicCustomer.Notes) & _
+                                    "' WHERE AA =" & topicCustomer.AA
         End If
 
         Try
@@ -676,31 +676,31 @@ Public Class dbManagement
 
     End Function
 
-    Public Function AddRecordDBTransaction(ByVal topicDelivery As AllPublics.structDBTransaction) As Boolean
+    Public Function AddRecordDBTransaction(ByVal topicTransaction As AllPublics.structDBTransaction) As Boolean
         Dim myCMD As SQLiteCommand = MyConn.CreateCommand()
 
-        If topicDelivery.AA = 0 Then
+        If topicTransaction.AA = 0 Then
             myCMD.CommandText = "INSERT INTO DBTransaction (DBTime,CustomerAA,CustomerName,ClearPaid,PaidBonus,RemainBonus,User,Notes ) " & _
-                                    "VALUES ('" & topicDelivery.dbTime & _
-                                    "','" & topicDelivery.CustomerAA & _
-                                    "','" & SqlText(topicDelivery.CustomerName) & _
-                                    "','" & topicDelivery.ClearPaid & _
-                                    "','" & topicDelivery.PaidBonus & _
-                                    "','" & topicDelivery.RemainBonus & _
-                                    "','" & SqlText(topicDelivery.User) & _
-                                    "','" & SqlText(topicDelivery.Notes) & _
+                                    "VALUES ('" & topicTransaction.dbTime & _
+                                    "','" & topicTransaction.CustomerAA & _
+                                    "','" & SqlText(topicTransaction.CustomerName) & _
+                                    "','" & topicTransaction.ClearPaid & _
+                                    "','" & topicTransaction.PaidBonus & _
+                                    "','" & topicTransaction.RemainBonus & _
+                                    "','" & SqlText(topicTransaction.User) & _
+                                    "','" & SqlText(topicTransaction.Notes) & _
                                     "')"
         Else
             myCMD.CommandText = "UPDATE DBTransaction SET " & _
-                                    "DBTime = '" & topicDelivery.dbTime & _
-                                    "', CustomerAA = '" & topicDelivery.CustomerAA & _
-                                    "', CustomerName = '" & SqlText(topicDelivery.CustomerName) & _
-                                    "', ClearPaid = '" & topicDelivery.ClearPaid & _
-                                    "', PaidBonus = '" & topicDelivery.PaidBonus & _
-                                    "', RemainBonus = '" & topicDelivery.RemainBonus & _
-                                    "', User = '" & SqlText(topicDelivery.User) & _
-                                    "', Notes = '" & SqlText(topicDelivery.Notes) & _
-                                    "' WHERE AA =" & topicDelivery.AA
+                                    "DBTime = '" & topicTransaction.dbTime & _
+                                    "', CustomerAA = '" & topicTransaction.CustomerAA & _
+                                    "', CustomerName = '" & SqlText(topicTransaction.CustomerName) & _
+                                    "', ClearPaid = '" & topicTransaction.ClearPaid & _
+                                    "', PaidBonus = '" & topicTransaction.PaidBonus & _
+                                    "', RemainBonus = '" & topicTransaction.RemainBonus & _
+                                    "', User = '" & SqlText(topicTransaction.User) & _
+                                    "', Notes = '" & SqlText(topicTransaction.Notes) & _
+                                    "' WHERE AA =" & topicTransaction.AA
         End If
 
         Try
@@ -712,37 +712,37 @@ Public Class dbManagement
 
     End Function
 
-    Public Function AddRecordDBregistration(ByVal topicDelivery As AllPublics.structDBregistration) As Boolean
+    Public Function AddRecordDBregistration(ByVal topicRegistration As AllPublics.structDBregistration) As Boolean
         Dim myCMD As SQLiteCommand = MyConn.CreateCommand()
 
-        If topicDelivery.AA = 0 Then
+        If topicRegistration.AA = 0 Then
             myCMD.CommandText = "INSERT INTO DBregistration (RegTime,Exp_Time,Processor,HardDisk,Motherboard,PC_ID,Register_key,Customer,Enable,MAC,Notes ) " & _
-                                    "VALUES ('" & topicDelivery.RegTime & _
-                                    "','" & topicDelivery.Exp_Time & _
-                                    "','" & SqlText(topicDelivery.Processor) & _
-                                    "','" & SqlText(topicDelivery.HardDisk) & _
-                                    "','" & SqlText(topicDelivery.Motherboard) & _
-                                    "','" & SqlText(topicDelivery.PC_ID) & _
-                                    "','" & SqlText(topicDelivery.Register_key) & _
-                                    "','" & SqlText(topicDelivery.Customer) & _
-                                    "','" & topicDelivery.Enable & _
-                                    "','" & SqlText(topicDelivery.MAC) & _
-                                    "','" & SqlText(topicDelivery.Notes) & _
+                                    "VALUES ('" & topicRegistration.RegTime & _
+                                    "','" & topicRegistration.Exp_Time & _
+                                    "','" & SqlText(topicRegistration.Processor) & _
+                                    "','" & SqlText(topicRegistration.HardDisk) & _
+                                    "','" & SqlText(topicRegistration.Motherboard) & _
+                                    "','" & SqlText(topicRegistration.PC_ID) & _
+                                    "','" & SqlText(topicRegistration.Register_key) & _
+                                    "','" & SqlText(topicRegistration.Customer) & _
+                                    "','" & topicRegistration.Enable & _
+                                    "','" & SqlText(topicRegistration.MAC) & _
+                                    "','" & SqlText(topicRegistration.Notes) & _
                                     "')"
         Else
             myCMD.CommandText = "UPDATE DBregistration SET " & _
-                                    "RegTime = '" & topicDelivery.RegTime & _
-                                    "', Exp_Time = '" & topicDelivery.Exp_Time & _
-                                    "', Processor = '" & SqlText(topicDelivery.Processor) & _
-                                    "', HardDisk = '" & SqlText(topicDelivery.HardDisk) & _
-                                    "', Motherboard = '" & SqlText(topicDelivery.Motherboard) & _
-                                    "', PC_ID = '" & SqlText(topicDelivery.PC_ID) & _
-                                    "', Register_key = '" & SqlText(topicDelivery.Register_key) & _
-                                    "', Customer = '" & SqlText(topicDelivery.Customer) & _
-                                    "', Enable = '" & topicDelivery.Enable & _
-                                    "', MAC = '" & SqlText(topicDelivery.MAC) & _
-                                    "', Notes = '" & SqlText(topicDelivery.Notes) & _
-                                    "' WHERE AA =" & topicDelivery.AA
+                                    "RegTime = '" & topicRegistration.RegTime & _
+                                    "', Exp_Time = '" & topicRegistration.Exp_Time & _
+                                    "', Processor = '" & SqlText(topicRegistration.Processor) & _
+                                    "', HardDisk = '" & SqlText(topicRegistration.HardDisk) & _
+                                    "', Motherboard = '" & SqlText(topicRegistration.Motherboard) & _
+                                    "', PC_ID = '" & SqlText(topicRegistration.PC_ID) & _
+                                    "', Register_key = '" & SqlText(topicRegistration.Register_key) & _
+                                    "', Customer = '" & SqlText(topicRegistration.Customer) & _
+                                    "', Enable = '" & topicRegistration.Enable & _
+                                    "', MAC = '" & SqlText(topicRegistration.MAC) & _
+                                    "', Notes = '" & SqlText(topicRegistration.Notes) & _
+                                    "' WHERE AA =" & topicRegistration.AA
         End If
 
         Try
@@ -1215,7 +1215,7 @@ Public Class dbManagement
 
     End Function
 
-    Public Function GetFromDBregistration(ByVal topicFilter As String, ByRef dbDeliveryList As List(Of AllPublics.structDBregistration)) As Boolean
+    Public Function GetFromDBregistration(ByVal topicFilter As String, ByRef dbRegistrationList As List(Of AllPublics.structDBregistration)) As Boolean
         Dim myReader As SQLiteDataReader
         Dim myCMD As SQLiteCommand = MyConn.CreateCommand()
         myCMD.CommandText = "SELECT * FROM DBregistration " & topicFilter
@@ -1225,7 +1225,7 @@ Public Class dbManagement
             GetFromDBregistration = True
 
             Dim NewDBregistration As AllPublics.structDBregistration
-            dbDeliveryList = New List(Of AllPublics.structDBregistration)
+            dbRegistrationList = New List(Of AllPublics.structDBregistration)
 
             While myReader.Read
                 NewDBregistration = New AllPublics.structDBregistration(True)
@@ -1247,7 +1247,7 @@ Public Class dbManagement
 
                     NewDBregistration.Notes = myReader("Notes")
 
-                    dbDeliveryList.Add(NewDBregistration)
+                    dbRegistrationList.Add(NewDBregistration)
 
 
                 Catch ex As Exception
@@ -1263,7 +1263,7 @@ Public Class dbManagement
         End Try
     End Function
 
-    Public Function GetFromDBTransaction(ByVal topicFilter As String, ByRef dbDeliveryList As List(Of AllPublics.structDBTransaction)) As Boolean
+    Public Function GetFromDBTransaction(ByVal topicFilter As String, ByRef dbTransactionList As List(Of AllPublics.structDBTransaction)) As Boolean
         Dim myReader As SQLiteDataReader
         Dim myCMD As SQLiteCommand = MyConn.CreateCommand()
         myCMD.CommandText = "SELECT * FROM DBTransaction " & topicFilter
@@ -1273,7 +1273,7 @@ Public Class dbManagement
             GetFromDBTransaction = True
 
             Dim NewDBTransaction As AllPublics.structDBTransaction
-            dbDeliveryList = New List(Of AllPublics.structDBTransaction)
+            dbTransactionList = New List(Of AllPublics.structDBTransaction)
 
             While myReader.Read
                 NewDBTransaction = New AllPublics.structDBTransaction(True)
@@ -1291,7 +1291,7 @@ Public Class dbManagement
                     NewDBTransaction.User = myReader("User")
                     NewDBTransaction.Notes = myReader("Notes")
 
-                    dbDeliveryList.Add(NewDBTransaction)
+                    dbTransactionList.Add(NewDBTransaction)
 
 
                 Catch ex As Exception
@@ -1307,7 +1307,7 @@ Public Class dbManagement
         End Try
     End Function
 
-    Public Function GetFromCustomers(ByVal topicFilter As String, ByRef dbDeliveryList As List(Of AllPublics.structCustomers)) As Boolean
+    Public Function GetFromCustomers(ByVal topicFilter As String, ByRef dbCustomersList As List(Of AllPublics.structCustomers)) As Boolean
         Dim localCulture As CultureInfo = CultureInfo.InvariantCulture
         Dim myReader As SQLiteDataReader
         Dim myCMD As SQLiteCommand = MyConn.CreateCommand()
@@ -1318,7 +1318,7 @@ Public Class dbManagement
             GetFromCustomers = True
 
             Dim NewCustomer As AllPublics.structCustomers
-            dbDeliveryList = New List(Of AllPublics.structCustomers)
+            dbCustomersList = New List(Of AllPublics.structCustomers)
 
             While myReader.Read
                 NewCustomer = New AllPublics.structCustomers(True)
@@ -1351,7 +1351,7 @@ Public Class dbManagement
 
                     NewCustomer.Notes = myReader("Notes")
 
-                    dbDeliveryList.Add(NewCustomer)
+                    dbCustomersList.Add(NewCustomer)
 
 
                 Catch ex As Exception

@@ -44,7 +44,7 @@ Public Class DatabaseTests
 
                  db.CloseConnection()
                  Assert.False(db.AddRecordCustomers(customer))
-                 Assert.False(db.RecordBonusCust0mer(customer))
+                 Assert.False(db.RecordBonusCustomer(customer))
                  Assert.False(db.AddRecordDBTransaction(New structDBTransaction(True)))
              End Sub)
     End Sub
