@@ -47,8 +47,8 @@ Public Class FrmBonus_point
     Public RFID_user(4) As String
     Public Name_user(4) As String
     Public Current_User As String
-    Public Usen_Open As Boolean = False
-    Public Terminal_Locock As Boolean
+    Public User_Open As Boolean = False
+    Public Terminal_Lock As Boolean
 
     'Terminal Global
     Public Const Term_Pack_lenght As Integer = 16
@@ -109,7 +109,7 @@ Public Class FrmBonus_point
 
     Private Sub Form1_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
 
-        Terminal_Locock = GetSetting("Bonus_point", "StartUp", "CheckTerminalLock", False)
+        Terminal_Lock = GetSetting("Bonus_point", "StartUp", "CheckTerminalLock", False)
 
         Application.CurrentCulture = New System.Globalization.CultureInfo("el-gr")
 
@@ -423,9 +423,9 @@ Public Class FrmBonus_point
                 If EncodingType = "Greek Dos 737" Then PRINTER_DOS_Encoding = Encoding.GetEncoding(737)
 
                 Dim PRINTER_Encoding As Encoding = If(EncodingType = "Greek Windows 1253", PRINTER_WIN_Encoding, PRINTER_DOS_Encoding)
-                Dim KariouByte() As Byte = PRINTER_Encoding.GetBytes(textbuffer)
-                For Each DatiByte In KariouByte
-                    sTemp += Chr(DatiByte)
+                Dim TextBytes() As Byte = PRINTER_Encoding.GetBytes(textbuffer)
+                For Each TextByte In TextBytes
+                    sTemp += Chr(TextByte)
                 Next
                 Encode = sTemp
         End Select
@@ -930,11 +930,11 @@ Public Class FrmBonus_point
 
         ElseIf Receive_Type = "Terminal1_RFID" Then
 
-            If Terminal_Locock = False Then
-                Usen_Open = True
+            If Terminal_Lock = False Then
+                User_Open = True
             End If
 
-            If Usen_Open = False Then
+            If User_Open = False Then
 
                 For i As Integer = 0 To RFID_user.Length - 1
                     If RFID_user(i) = Read_terminal Then
@@ -942,7 +942,7 @@ Public Class FrmBonus_point
                         Thread.Sleep(1500)
                         Send_Message_Terminal(Center_Ascii_LCD("Terminal"), Center_Ascii_LCD("Ready!"))
                         Current_User = Name_user(i)
-                        Usen_Open = True
+                        User_Open = True
                         User_Off_Timer.Enabled = True
                         Exit Sub
                     End If
@@ -1024,7 +1024,7 @@ Public Class FrmBonus_point
 
     Private Sub Timer_Get_RFID_Tick(sender As Object, e As EventArgs) Handles Timer_Get_RFID.Tick
 
-        Dim Key_Get_Rfid As String = ""
+        Dim Typed_Liters As String = ""
         Dim Total_Liters As String = ""
         Dim Total_Bonus As String = ""
         Dim Total_Amount As String = ""
@@ -1075,10 +1075,10 @@ wait_number:
 
                     ' Clear bonus of current winer
 
-                    Dim PaindBonus As Integer = GetSetting("Bonus_point", "StartUp", "Bonus", "0")
+                    Dim PaidBonus As Integer = GetSetting("Bonus_point", "StartUp", "Bonus", "0")
                     Dim Name_customer As String = structCustomers(0).Name & " " & structCustomers(0).Surname
 
-                    If Record_bonus(structCustomers(0).AA, structCustomers(0).Bonus, PaindBonus, Current_User, Name_customer) Then
+                    If Record_bonus(structCustomers(0).AA, structCustomers(0).Bonus, PaidBonus, Current_User, Name_customer) Then
                         Dim Bonus As String = structCustomers(0).Bonus
                         PrintCustomerWin(Bonus, Name_customer)
                         Send_Message_Terminal(Center_Ascii_LCD("Paid 100 Points"), Center_Ascii_LCD("Saving..."))
@@ -1128,14 +1128,14 @@ wait_number:
                     Total_Liters = structCustomers(0).Liters
                     Total_Bonus = structCustomers(0).Bonus
                     Total_Amount = structCustomers(0).Amount
-                    Dim dlt As Integer = Convert.ToInt32(Val(Key_Get_Rfid))
-                    Total_Liters = Convert.ToString(Convert.ToInt32(Convert.ToDecimal(Total_Liters)) + dlt)
-                    Dim shuffledouble As Decimal = Convert.ToDecimal(Litro_point)
+                    Dim Liters As Integer = Convert.ToInt32(Val(Typed_Liters))
+                    Total_Liters = Convert.ToString(Convert.ToInt32(Convert.ToDecimal(Total_Liters)) + Liters)
+                    Dim EarnedBonus As Decimal = Convert.ToDecimal(Litro_point)
                     Dim AmountNow As Integer = Convert.ToInt32(Convert.ToDecimal(Total_Amount))
-                    Dim AmountPrice As Integer = Convert.ToInt32(Convert.ToDecimal(Total_Bonus))
-                    shuffledouble = shuffledouble * dlt
-                    Total_Bonus = Convert.ToString(Convert.ToInt32(AmountPrice + shuffledouble))
-                    Total_Amount = Convert.ToString(Convert.ToInt32(AmountNow + (dlt * Litro_Price)))
+                    Dim BonusNow As Integer = Convert.ToInt32(Convert.ToDecimal(Total_Bonus))
+                    EarnedBonus = EarnedBonus * Liters
+                    Total_Bonus = Convert.ToString(Convert.ToInt32(BonusNow + EarnedBonus))
+                    Total_Amount = Convert.ToString(Convert.ToInt32(AmountNow + (Liters * Litro_Price)))
 
                     Dim structUpdate As New structCustomers
                     structUpdate.AA = structCustomers(0).AA
@@ -1158,13 +1158,13 @@ wait_number:
 
                         lbClients.Items.Add("Recond to DB ok!")
                         Send_Message_Terminal("Saved", "Bonus: " & Total_Bonus)
-                        Dim TotalBonus_2 As String = shuffledouble
+                        Dim Bonus_2 As String = EarnedBonus
                         Dim name_2 As String = structCustomers(0).Name & " " & structCustomers(0).Surname
                         Dim Chk_print As Boolean
-                        Chk_print = PrintCustomerTotal(TotalBonus_2, Total_Bonus, name_2)
-                        shuffledouble = TotalBonus_2
+                        Chk_print = PrintCustomerTotal(Bonus_2, Total_Bonus, name_2)
+                        EarnedBonus = Bonus_2
 
-                        ListBox1.Items.Add(structCustomers(0).Surname & " " & structCustomers(0).Name & " at: " & Format(Now, "HH:mm:ss") & " --> got bonus: " & shuffledouble)
+                        ListBox1.Items.Add(structCustomers(0).Surname & " " & structCustomers(0).Name & " at: " & Format(Now, "HH:mm:ss") & " --> got bonus: " & EarnedBonus)
                         Thread.Sleep(2000)
                         Send_Message_Terminal(Center_Ascii_LCD("Terminal"), Center_Ascii_LCD("Ready!"))
 
@@ -1186,12 +1186,12 @@ wait_number:
                 TerminalKey1 = Nothing
             End If
 
-            If Len(Key_Get_Rfid) < 3 Then
+            If Len(Typed_Liters) < 3 Then
                 If Len(TerminalKey1) = 1 Then
-                    Key_Get_Rfid &= TerminalKey1
+                    Typed_Liters &= TerminalKey1
                     TerminalKey1 = Nothing
-                    Send_Message_Terminal(LabelTerminal, "Liters: " & Key_Get_Rfid)
-                    If Cursor Then Send_Cursor_Terminal(200 + Len(Key_Get_Rfid), True)
+                    Send_Message_Terminal(LabelTerminal, "Liters: " & Typed_Liters)
+                    If Cursor Then Send_Cursor_Terminal(200 + Len(Typed_Liters), True)
                 End If
             End If
 
@@ -1369,7 +1369,7 @@ wait_number:
     End Function
 
     Private Sub User_off_Timer_Tick(sender As Object, e As EventArgs) Handles User_Off_Timer.Tick
-        Usen_Open = False
+        User_Open = False
         User_Off_Timer.Enabled = False
     End Sub
 
@@ -1462,8 +1462,8 @@ wait_number:
                 Dim elvisfile_seq As New ElvisFile
 
                 If ElvisQueue.Count = 0 Then GoTo read_file2
-                For Each dkl As ElvisFile In ElvisQueue
-                    elvisfile_seq = dkl
+                For Each QueuedFile As ElvisFile In ElvisQueue
+                    elvisfile_seq = QueuedFile
                     If newFile = elvisfile_seq.TransSeqNum Then Exit Sub
                 Next
 
@@ -1507,8 +1507,8 @@ read_file2:
                 Dim elvisfile_seq As New ElvisFile
 
                 If ElvisQueue.Count = 0 Then GoTo read_file
-                For Each dkl As ElvisFile In ElvisQueue
-                    elvisfile_seq = dkl
+                For Each QueuedFile As ElvisFile In ElvisQueue
+                    elvisfile_seq = QueuedFile
                     If newFile = elvisfile_seq.TransSeqNum Then Exit Sub
                 Next
 

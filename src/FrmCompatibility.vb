@@ -104,12 +104,12 @@ Public Class FrmCompatibility
         SaveSetting("Bonus_point", "StartUp", "CheckTerminalLock", CheckTerminalLock.Checked)
 
         If CheckTerminalLock.Checked = True Then
-            FrmBonus_point.Usen_Open = False
-            FrmBonus_point.Terminal_Locock = True
+            FrmBonus_point.User_Open = False
+            FrmBonus_point.Terminal_Lock = True
         Else
             ' Only unlocking restarts User_Off_Timer. Locking leaves it in its current state.
-            FrmBonus_point.Usen_Open = True
-            FrmBonus_point.Terminal_Locock = False
+            FrmBonus_point.User_Open = True
+            FrmBonus_point.Terminal_Lock = False
             FrmBonus_point.User_Off_Timer.Enabled = True
         End If
 
