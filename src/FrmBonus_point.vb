@@ -718,13 +718,11 @@ Public Class FrmBonus_point
     End Sub
 
     Private Sub NewRegistrationToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles NewRegistrationToolStripMenuItem.Click
-        Dim f As New FrmNewRegistration
         FrmNewRegistration.Show()
         FrmNewRegistration.Focus()
     End Sub
 
     Private Sub FindCustomerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles FindCustomerToolStripMenuItem.Click
-        Dim f As New FrmSearchCustomer
         FrmSearchCustomer.Show()
         FrmSearchCustomer.Focus()
         FrmSearchCustomer.Get_Settings()
@@ -1455,7 +1453,6 @@ wait_number:
                 Dim Document_dataset As New DataSet                                            ' Create new Dataset
                 Document_dataset.ReadXml(XmlReader.Create(stringReader, New XmlReaderSettings()))   ' Read XML to Dataset
                 Dim Document_dataview As New DataView(Document_dataset.Tables(0))          ' Create dataview
-                Dim Records_Dataview As Integer = Document_dataview.Count   ' Get numbers of records of dataview
 
                 newFile = Document_dataview(0).Item("TransSeqNum").ToString
 
@@ -1500,7 +1497,6 @@ read_file2:
                     xrTransactions.Close()
                 End Try
                 Dim Document_dataview As New DataView(Document_dataset.Tables(0))          ' Create dataview
-                Dim Records_Dataview As Integer = Document_dataview.Count   ' Get numbers of records of dataview
 
                 newFile = Document_dataview(0).Item("TransSeqNum").ToString
 

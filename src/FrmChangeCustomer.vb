@@ -68,35 +68,35 @@ Public Class FrmChangeCustomer
             End If
             Dim serializer As XmlSerializer
             Dim reader As StringReader
-            Dim deserializedPerson As OutputData
+            Dim deserializedOutputs As OutputData
             serializer = New XmlSerializer(GetType(OutputData))
             reader = New StringReader(Getdata)
-            deserializedPerson = CType(serializer.Deserialize(reader), OutputData)
+            deserializedOutputs = serializer.Deserialize(reader)
 
             reader.Close()
-            CheckOutput1.Checked = deserializedPerson.CheckOutputs(0)
-            CheckOutput2.Checked = deserializedPerson.CheckOutputs(1)
-            CheckOutput3.Checked = deserializedPerson.CheckOutputs(2)
-            CheckOutput4.Checked = deserializedPerson.CheckOutputs(3)
-            CheckOutput5.Checked = deserializedPerson.CheckOutputs(4)
-            CheckOutput6.Checked = deserializedPerson.CheckOutputs(5)
-            CheckOutput7.Checked = deserializedPerson.CheckOutputs(6)
-            CheckOutput8.Checked = deserializedPerson.CheckOutputs(7)
+            CheckOutput1.Checked = deserializedOutputs.CheckOutputs(0)
+            CheckOutput2.Checked = deserializedOutputs.CheckOutputs(1)
+            CheckOutput3.Checked = deserializedOutputs.CheckOutputs(2)
+            CheckOutput4.Checked = deserializedOutputs.CheckOutputs(3)
+            CheckOutput5.Checked = deserializedOutputs.CheckOutputs(4)
+            CheckOutput6.Checked = deserializedOutputs.CheckOutputs(5)
+            CheckOutput7.Checked = deserializedOutputs.CheckOutputs(6)
+            CheckOutput8.Checked = deserializedOutputs.CheckOutputs(7)
 
-            CheckReader1.Checked = deserializedPerson.CheckReaders(0)
-            CheckReader2.Checked = deserializedPerson.CheckReaders(1)
-            CheckReader3.Checked = deserializedPerson.CheckReaders(2)
-            CheckReader4.Checked = deserializedPerson.CheckReaders(3)
-            CheckReader5.Checked = deserializedPerson.CheckReaders(4)
-            CheckReader6.Checked = deserializedPerson.CheckReaders(5)
-            CheckReader7.Checked = deserializedPerson.CheckReaders(6)
-            CheckReader8.Checked = deserializedPerson.CheckReaders(7)
+            CheckReader1.Checked = deserializedOutputs.CheckReaders(0)
+            CheckReader2.Checked = deserializedOutputs.CheckReaders(1)
+            CheckReader3.Checked = deserializedOutputs.CheckReaders(2)
+            CheckReader4.Checked = deserializedOutputs.CheckReaders(3)
+            CheckReader5.Checked = deserializedOutputs.CheckReaders(4)
+            CheckReader6.Checked = deserializedOutputs.CheckReaders(5)
+            CheckReader7.Checked = deserializedOutputs.CheckReaders(6)
+            CheckReader8.Checked = deserializedOutputs.CheckReaders(7)
 
             Dim ReadText2 As String = Getdata
             Dim reader2 As StringReader
             reader2 = New StringReader(ReadText2)
-            Dim deserializedPerson2 As OutputData
-            deserializedPerson2 = CType(serializer.Deserialize(reader2), OutputData)
+            Dim deserializedOutputs2 As OutputData
+            deserializedOutputs2 = serializer.Deserialize(reader2)
             reader2.Close()
 
 

@@ -124,14 +124,11 @@ Public Class FrmCompatibility
     End Sub
 
     Private Sub ButtonPath_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonPath.Click
-        Dim apppath As String = AppDomain.CurrentDomain.BaseDirectory
-        TextBoxPath.Text = apppath
+        TextBoxPath.Text = AppDomain.CurrentDomain.BaseDirectory
     End Sub
 
     Private Sub OpenFolder_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OpenFolder.Click
-        Dim folderPathxxx As String = TextBoxPath.Text
-
-        System.Diagnostics.Process.Start("explorer.exe", folderPathxxx)
+        System.Diagnostics.Process.Start("explorer.exe", TextBoxPath.Text)
     End Sub
 
     Private Sub TextBoxPath_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TextBoxPath.TextChanged
