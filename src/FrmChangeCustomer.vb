@@ -26,9 +26,9 @@ Public Class FrmChangeCustomer
                 If MsgBox("This customer has " & words(4) & "points of bonus!" _
                           & vbLf & "Do you want to pay the Bonus?",
                          MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
-                    Dim savedata2 As Integer = GetSetting("Bonus_point", "StartUp", "Bonus", "0")
+                    Dim PaidBonus As Integer = GetSetting("Bonus_point", "StartUp", "Bonus", "0")
                     Dim NAME_Customer As String = Split(Trim(words(3)), " - ")(0)
-                    If FrmBonus_point.Record_bonus(CInt(words(1)), CDec(words(4)), savedata2, "From PC", NAME_Customer) Then
+                    If FrmBonus_point.Record_bonus(CInt(words(1)), CDec(words(4)), PaidBonus, "From PC", NAME_Customer) Then
                         MsgBox("Payment of " & BonusLiter & " points saved" & vbLf _
                                & "To customer " & NAME_Customer)
                         FrmBonus_point.ListBox1.Items.Clear()

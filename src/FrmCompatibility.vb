@@ -135,7 +135,7 @@ Public Class FrmCompatibility
 
     End Sub
 
-    Private Sub CheckBox1_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles USB_CheckBox.CheckedChanged
+    Private Sub USB_CheckBox_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles USB_CheckBox.CheckedChanged
         SaveSetting("Bonus_point", "StartUp", "USB_CheckBox", USB_CheckBox.Checked)
     End Sub
 End Class

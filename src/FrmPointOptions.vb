@@ -281,16 +281,16 @@ Public Class FrmPointOptions
             ' A missing file is reported and nothing is offered for recording.
             If IO.File.Exists(File_name) Then
                 Dim MyFile As String = IO.File.ReadAllText(File_name, System.Text.Encoding.Default)
-                Dim remove() = (MyFile.TrimEnd(ControlChars.Cr, ControlChars.Lf) & vbLf).Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
-                Dim remove_ As String
+                Dim Lines() = (MyFile.TrimEnd(ControlChars.Cr, ControlChars.Lf) & vbLf).Split(New String() {vbCrLf, vbLf}, StringSplitOptions.None)
+                Dim Row_text As String
                 Dim Data_() As String
                 ' Example: a header plus 3 data lines, ended here with one newline, splits into 5
                 ' pieces, so End_ = 4 and WorkArr gets rows 0-2. The last piece, after the final
                 ' newline, is never read.
-                End_ = UBound(remove)
+                End_ = UBound(Lines)
                 ' The header's field count fixes Column for every row. A data row with fewer
                 ' fields makes Data_(j) throw.
-                Data_ = remove(0).Split(";")
+                Data_ = Lines(0).Split(";")
 
                 Column = UBound(Data_)
                 ReDim WorkArr(End_ - 2, Column)
@@ -298,18 +298,18 @@ Public Class FrmPointOptions
                 ' Data row i is stored at WorkArr(i - 1), so row 0 of WorkArr is the first line
                 ' after the header.
                 For i = 1 To End_ - 1
-                    Data_ = remove(i).Split(";")
+                    Data_ = Lines(i).Split(";")
                     For j = 0 To Column
                         WorkArr(i - 1, j) = Data_(j)
                     Next j
                 Next i
 
                 For i = 0 To End_ - 2
-                    remove_ = ""
+                    Row_text = ""
                     For j = 0 To Column
-                        remove_ = remove_ & WorkArr(i, j) & ";"
+                        Row_text = Row_text & WorkArr(i, j) & ";"
                     Next j
-                    Me.ListBoxImport.Items.Add(remove_)
+                    Me.ListBoxImport.Items.Add(Row_text)
                 Next i
 
 
@@ -328,7 +328,7 @@ Public Class FrmPointOptions
                 Me.ProgressBarRecord.Maximum = End_
                 Me.ProgressBarRecord.Value = 0
 
-                Dim recover As Integer = 0
+                Dim Recorded As Integer = 0
                 Dim dbManag1 As New dbManagement("c:\bonus_point\MyDB\Customers.db;")
                 Dim SqlWhere As String
                 Dim strucCustomers_ As New List(Of AllPublics.structCustomers)
@@ -367,7 +367,7 @@ Public Class FrmPointOptions
                         ' Only rows the insert reports as added are counted in the total.
                         If ((dbManag1.AddRecordCustomers(strucCustomers))) Then
                             Me.ProgressBarRecord.Value = k
-                            recover += 1
+                            Recorded += 1
 
                         End If
                     End If
@@ -375,7 +375,7 @@ Public Class FrmPointOptions
                 Me.ProgressBarRecord.Value = Me.ProgressBarRecord.Maximum
 
                 Me.ListBoxImport.Items.Add("Finish recording.")
-                Me.ListBoxImport.Items.Add("Total records: " & recover.ToString)
+                Me.ListBoxImport.Items.Add("Total records: " & Recorded.ToString)
 
                 dbManag1 = Nothing
 
